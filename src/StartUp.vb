@@ -288,7 +288,7 @@ ByVal e As System.EventArgs) Handles MyBase.Load
     Private Sub LV_ItemChecked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemCheckedEventArgs) Handles LV.ItemChecked
         ' Codes without "d" are enabled and codes with "d" are disabled. Checking moves an entry
         ' out of its disabled location, and unchecking moves it in. The code in column 3 is then
-        ' updated so it matches the new location.
+        ' updated so it matches the new location, and so is a moved file's path in column 1.
         If loaded Then
             Dim name As String = e.Item.Text
             If e.Item.Checked Then
@@ -296,9 +296,11 @@ ByVal e As System.EventArgs) Handles MyBase.Load
                     Case "00d"
                         Dim fn As String = e.Item.SubItems(1).Text
                         My.Computer.FileSystem.MoveFile(fn, asf & "\" & name)
+                        e.Item.SubItems(1).Text = asf & "\" & name
                     Case "01d"
                         Dim fn As String = e.Item.SubItems(1).Text
                         My.Computer.FileSystem.MoveFile(fn, usf & "\" & name)
+                        e.Item.SubItems(1).Text = usf & "\" & name
                     Case "100d"
                         doikey(ard, ar, name)
                     Case "101d"
@@ -317,9 +319,11 @@ ByVal e As System.EventArgs) Handles MyBase.Load
                     Case "00"
                         Dim fn As String = e.Item.SubItems(1).Text
                         My.Computer.FileSystem.MoveFile(fn, asfd & "\" & name)
+                        e.Item.SubItems(1).Text = asfd & "\" & name
                     Case "01"
                         Dim fn As String = e.Item.SubItems(1).Text
                         My.Computer.FileSystem.MoveFile(fn, usfd & "\" & name)
+                        e.Item.SubItems(1).Text = usfd & "\" & name
                     Case "100"
                         doikey(ar, ard, name)
                     Case "101"

@@ -1,0 +1,3 @@
+Public Class AddStartup
+
+End Class
