@@ -169,4 +169,25 @@ Public Class StartUpTests
         Assert.Equal(fn, Getpath(fn & " -x -y"))
         Assert.Equal("", Getpath(IO.Path.Combine(dir, "none.exe") & " -x"))
     End Sub
+
+    <Fact>
+    Sub Add_PutsTheQuotedPathInTheUsersRunAndTheListShowsIt()
+        Dim fn As String = newfile(pre & "add.exe")
+        Dim count As Integer = f.ur.ValueCount
+        Dim dialog As AddStartup = Global.StartUpManager.My.MyProject.Forms.AddStartup
+        dialog.Show()
+        dialog.RB4.Checked = True
+        dialog.Butok.PerformClick()
+        Assert.Equal(count, f.ur.ValueCount)
+
+        dialog = Global.StartUpManager.My.MyProject.Forms.AddStartup
+        dialog.Show()
+        dialog.TB.Text = fn
+        dialog.RB4.Checked = True
+        dialog.Butok.PerformClick()
+        Assert.Equal("""" & fn & """", f.ur.GetValue(pre & "add"))
+        showuserrun()
+        f.Butrefresh.PerformClick()
+        Assert.True(rows(pre & "add").Single.Checked)
+    End Sub
 End Class
