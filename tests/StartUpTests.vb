@@ -190,4 +190,38 @@ Public Class StartUpTests
         f.Butrefresh.PerformClick()
         Assert.True(rows(pre & "add").Single.Checked)
     End Sub
+
+    <Fact>
+    Sub Language_TakesTheLabelsFromTheLanguageFile()
+        language = "English"
+        Try
+            f.Show()
+            Assert.Equal("All", f.TV.Nodes(0).Text)
+            Assert.Equal("Yours", f.TV.Nodes(0).Nodes(1).Nodes(1).Text)
+            Assert.Equal("Refresh", f.Butrefresh.Text)
+            Assert.Equal("Path", f.LV.Columns(1).Text)
+            Assert.Equal("Startup type", f.LV.Columns(2).Text)
+            Dim dialog As AddStartup = Global.StartUpManager.My.MyProject.Forms.AddStartup
+            Assert.Equal("Add startup", dialog.Text)
+            Assert.Equal("Registry\Yours\Run", dialog.RB4.Text)
+            Assert.Equal("Programs|*.exe|All files|*.*", dialog.OFD.Filter)
+        Finally
+            language = "Việt Nam"
+            Global.StartUpManager.My.MyProject.Forms.AddStartup = Nothing
+        End Try
+    End Sub
+
+    <Fact>
+    Sub Language_AFileWithoutItsStartupHeaderThrows()
+        Dim fn As String = IO.Path.Combine(currentdir, "Language", pre & ".txt")
+        IO.File.WriteAllText(fn, "[GENERAL]" & vbLf & "Name" & vbLf)
+        language = pre
+        Try
+            Assert.Throws(Of NullReferenceException)(Sub() f.loadlanguage())
+            Assert.Equal("Tất cả", f.TV.Nodes(0).Text)
+        Finally
+            language = "Việt Nam"
+            IO.File.Delete(fn)
+        End Try
+    End Sub
 End Class
