@@ -9,10 +9,9 @@ Public Class StartUp
     ''' </summary>
     Dim usfd As String = usf & "Disable"
     ''' <summary>
-    ''' Every occurrence of the user name in the path becomes "All Users":
-    ''' ...\&lt;user&gt;\...\Startup turns into ...\All Users\...\Startup.
+    ''' The all-users startup folder, which Windows may keep outside the user-profile tree.
     ''' </summary>
-    Public asf As String = usf.Replace(Environment.UserName, "All Users")
+    Public asf As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonStartup)
     Dim asfd As String = asf & "Disable"
     ''' <summary>
     ''' These initializers run when the form is built. Each key, and its "-" twin holding disabled
@@ -52,38 +51,38 @@ ByVal e As System.EventArgs) Handles MyBase.Load
         TV_AfterSelect(Nothing, Nothing)
     End Sub
     Sub loadlanguage()
-        Dim sr As IO.StreamReader = IO.File.OpenText(currentdir & "\Language\" & language & ".txt")
-        ' Lines are skipped up to the [STARTUP] header. If the header is missing, ReadLine returns
-        ' Nothing at end of file and ToUpper throws. The Load handler catches that and shows the
-        ' message.
-        Do While sr.ReadLine.ToUpper <> "[STARTUP]"
-        Loop
-        sr.ReadLine()
-        ' The lines after the header must follow this exact node order. The current user's Run and
-        ' Run Once labels are then copied from the all-users ones.
-        For Each ob As Object In {TV.Nodes(0), TV.Nodes(0).Nodes(0), TV.Nodes(0).Nodes(1), TV.Nodes(0).Nodes(0).Nodes(0), TV.Nodes(0).Nodes(0).Nodes(1)}
-            ob.text = sr.ReadLine.Replace("{ENTER}", vbNewLine)
-        Next
-        TV.Nodes(0).Nodes(1).Nodes(0).Text = TV.Nodes(0).Nodes(0).Nodes(0).Text
-        TV.Nodes(0).Nodes(1).Nodes(1).Text = TV.Nodes(0).Nodes(0).Nodes(1).Text
-        Dim a() As String = loadgeneralword()
-        With AddStartup
-            For Each ob As Object In {AddStartup, .Lb, .GB, .RB1, .RB2, .RB3, .RB4}
+        Using sr As IO.StreamReader = IO.File.OpenText(currentdir & "\Language\" & language & ".txt")
+            ' Lines are skipped up to the [STARTUP] header. If the header is missing, ReadLine returns
+            ' Nothing at end of file and ToUpper throws. The Load handler catches that and shows the
+            ' message.
+            Do While sr.ReadLine.ToUpper <> "[STARTUP]"
+            Loop
+            sr.ReadLine()
+            ' The lines after the header must follow this exact node order. The current user's Run and
+            ' Run Once labels are then copied from the all-users ones.
+            For Each ob As Object In {TV.Nodes(0), TV.Nodes(0).Nodes(0), TV.Nodes(0).Nodes(1), TV.Nodes(0).Nodes(0).Nodes(0), TV.Nodes(0).Nodes(0).Nodes(1)}
                 ob.text = sr.ReadLine.Replace("{ENTER}", vbNewLine)
             Next
-            .OFD.Filter = a(16)
-            .Butok.Text = a(13)
-            .Butsl.Text = a(12)
-        End With
-        LV.Columns(2).Text = AddStartup.GB.Text
-        sr.Close()
-        Butrefresh.Text = a(17)
-        Butadd.Text = a(5)
-        Butdel.Text = a(6)
-        Butopendir.Text = a(12)
-        Butrun.Text = a(10)
-        LV.Columns(0).Text = a(0)
-        LV.Columns(1).Text = a(18)
+            TV.Nodes(0).Nodes(1).Nodes(0).Text = TV.Nodes(0).Nodes(0).Nodes(0).Text
+            TV.Nodes(0).Nodes(1).Nodes(1).Text = TV.Nodes(0).Nodes(0).Nodes(1).Text
+            Dim a() As String = loadgeneralword()
+            With AddStartup
+                For Each ob As Object In {AddStartup, .Lb, .GB, .RB1, .RB2, .RB3, .RB4}
+                    ob.text = sr.ReadLine.Replace("{ENTER}", vbNewLine)
+                Next
+                .OFD.Filter = a(16)
+                .Butok.Text = a(13)
+                .Butsl.Text = a(12)
+            End With
+            LV.Columns(2).Text = AddStartup.GB.Text
+            Butrefresh.Text = a(17)
+            Butadd.Text = a(5)
+            Butdel.Text = a(6)
+            Butopendir.Text = a(12)
+            Butrun.Text = a(10)
+            LV.Columns(0).Text = a(0)
+            LV.Columns(1).Text = a(18)
+        End Using
     End Sub
     Private Sub TV_AfterSelect(ByVal sender As System.Object, _
     ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TV.AfterSelect
@@ -237,9 +236,9 @@ ByVal e As System.EventArgs) Handles MyBase.Load
     Private Sub Butrun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butrun.Click
         If LV.SelectedItems.Count > 0 Then
             Dim s As Object = LV.SelectedItems(0).SubItems(1).Text
-            ' Column 1 is passed to Shell as a whole command line, and any failure to start it is
-            ' ignored.
-            Try : Shell(CStr(s), AppWinStyle.NormalFocus)
+            ' A startup-folder row's column 1 is a file, opened as the shell opens it. A registry
+            ' row's is passed to Shell as a whole command line. Any failure to start it is ignored.
+            Try : If LV.SelectedItems(0).SubItems(3).Text.StartsWith("0") Then Process.Start(CStr(s)) Else Shell(CStr(s), AppWinStyle.NormalFocus)
             Catch : End Try
         End If
     End Sub
