@@ -12,17 +12,17 @@ Module General
         Catch : End Try
     End Sub
     Function loadgeneralword() As String()
-        Dim sr As IO.StreamReader = IO.File.OpenText(currentdir & "\Language\" & language & ".txt")
-        Do While sr.ReadLine.ToUpper <> "[GENERAL]"
-        Loop
-        Dim words As New List(Of String)
-        Dim line As String = sr.ReadLine
-        Do Until line Is Nothing OrElse line.StartsWith("[")
-            words.Add(line)
-            line = sr.ReadLine
-        Loop
-        sr.Close()
-        Return words.ToArray
+        Using sr As IO.StreamReader = IO.File.OpenText(currentdir & "\Language\" & language & ".txt")
+            Do While sr.ReadLine.ToUpper <> "[GENERAL]"
+            Loop
+            Dim words As New List(Of String)
+            Dim line As String = sr.ReadLine
+            Do Until line Is Nothing OrElse line.StartsWith("[")
+                words.Add(line)
+                line = sr.ReadLine
+            Loop
+            Return words.ToArray
+        End Using
     End Function
     ''' <summary>
     ''' The file that a command line starts: the quoted part when the line starts with a quote,
