@@ -235,10 +235,10 @@ ByVal e As System.EventArgs) Handles MyBase.Load
     End Sub
     Private Sub Butrun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butrun.Click
         If LV.SelectedItems.Count > 0 Then
-            Dim s As Object = LV.SelectedItems(0).SubItems(1).Text
+            Dim s As String = LV.SelectedItems(0).SubItems(1).Text
             ' A startup-folder row's column 1 is a file, opened as the shell opens it. A registry
             ' row's is passed to Shell as a whole command line. Any failure to start it is ignored.
-            Try : If LV.SelectedItems(0).SubItems(3).Text.StartsWith("0") Then Process.Start(CStr(s)) Else Shell(CStr(s), AppWinStyle.NormalFocus)
+            Try : If LV.SelectedItems(0).SubItems(3).Text.StartsWith("0") Then Process.Start(s) Else Shell(s, AppWinStyle.NormalFocus)
             Catch : End Try
         End If
     End Sub
