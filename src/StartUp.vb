@@ -293,12 +293,10 @@ ByVal e As System.EventArgs) Handles MyBase.Load
             If e.Item.Checked Then
                 Select Case e.Item.SubItems(3).Text
                     Case "00d"
-                        Dim fn As String = e.Item.SubItems(1).Text
-                        My.Computer.FileSystem.MoveFile(fn, asf & "\" & name)
+                        My.Computer.FileSystem.MoveFile(e.Item.SubItems(1).Text, asf & "\" & name)
                         e.Item.SubItems(1).Text = asf & "\" & name
                     Case "01d"
-                        Dim fn As String = e.Item.SubItems(1).Text
-                        My.Computer.FileSystem.MoveFile(fn, usf & "\" & name)
+                        My.Computer.FileSystem.MoveFile(e.Item.SubItems(1).Text, usf & "\" & name)
                         e.Item.SubItems(1).Text = usf & "\" & name
                     Case "100d"
                         doikey(ard, ar, name)
@@ -316,12 +314,10 @@ ByVal e As System.EventArgs) Handles MyBase.Load
             Else
                 Select Case e.Item.SubItems(3).Text
                     Case "00"
-                        Dim fn As String = e.Item.SubItems(1).Text
-                        My.Computer.FileSystem.MoveFile(fn, asfd & "\" & name)
+                        My.Computer.FileSystem.MoveFile(e.Item.SubItems(1).Text, asfd & "\" & name)
                         e.Item.SubItems(1).Text = asfd & "\" & name
                     Case "01"
-                        Dim fn As String = e.Item.SubItems(1).Text
-                        My.Computer.FileSystem.MoveFile(fn, usfd & "\" & name)
+                        My.Computer.FileSystem.MoveFile(e.Item.SubItems(1).Text, usfd & "\" & name)
                         e.Item.SubItems(1).Text = usfd & "\" & name
                     Case "100"
                         doikey(ar, ard, name)
