@@ -65,23 +65,23 @@ ByVal e As System.EventArgs) Handles MyBase.Load
             Next
             TV.Nodes(0).Nodes(1).Nodes(0).Text = TV.Nodes(0).Nodes(0).Nodes(0).Text
             TV.Nodes(0).Nodes(1).Nodes(1).Text = TV.Nodes(0).Nodes(0).Nodes(1).Text
-            Dim a() As String = loadgeneralword()
+            Dim words() As String = loadgeneralword()
             With AddStartup
                 For Each ob As Object In {AddStartup, .Lb, .GB, .RB1, .RB2, .RB3, .RB4}
                     ob.text = sr.ReadLine.Replace("{ENTER}", vbNewLine)
                 Next
-                .OFD.Filter = a(16)
-                .Butok.Text = a(13)
-                .Butsl.Text = a(12)
+                .OFD.Filter = words(16)
+                .Butok.Text = words(13)
+                .Butsl.Text = words(12)
             End With
             LV.Columns(2).Text = AddStartup.GB.Text
-            Butrefresh.Text = a(17)
-            Butadd.Text = a(5)
-            Butdel.Text = a(6)
-            Butopendir.Text = a(12)
-            Butrun.Text = a(10)
-            LV.Columns(0).Text = a(0)
-            LV.Columns(1).Text = a(18)
+            Butrefresh.Text = words(17)
+            Butadd.Text = words(5)
+            Butdel.Text = words(6)
+            Butopendir.Text = words(12)
+            Butrun.Text = words(10)
+            LV.Columns(0).Text = words(0)
+            LV.Columns(1).Text = words(18)
         End Using
     End Sub
     Private Sub TV_AfterSelect(ByVal sender As System.Object, _
